@@ -3,7 +3,7 @@ Imports System.IO.Ports
 Module Protocollo
     ''' <summary>
     ''' Asks the unit for one weight reading into Peso_Rx; returns False after too many timeouts or
-    ''' rejections.
+    ''' rejections, when the port is closed, or when the port or a short reply raises an error.
     ''' </summary>
     Public Function leggi_valori(ByRef PortSerial As System.IO.Ports.SerialPort, _
                              ByRef Tempo As Timer) As Boolean
@@ -18,7 +18,10 @@ Module Protocollo
             errCount = 0
             While True
                 rx = ""
-                If Not PortSerial.IsOpen Then Exit While
+                If Not PortSerial.IsOpen Then
+                    letto = False
+                    Exit While
+                End If
 
                 'invia comando di richiesta, con controllo del ricevuto
                 PortSerial.Write(Chr(2) & "N" & Chr(4))
@@ -72,7 +75,7 @@ Module Protocollo
 seconda_richiesta:
             End While
         Catch ex As Exception
-
+            letto = False
         End Try
         Return letto
 

@@ -41,7 +41,7 @@ Module Variabili
     ''' </summary>
     Public Function check_sum(ByVal dati As String)
         Dim stringa As Long
-        Dim ii As Byte
+        Dim ii As Integer
         stringa = 0
         For ii = 1 To Len(dati)
             stringa = stringa + Asc(Mid(dati, ii, 1))
@@ -72,7 +72,7 @@ Module Variabili
             If (Asc(car1) >= 48) And (Asc(car1) <= 57) Then
                 N1 = Val(car1)
             Else
-                Select Case Asc(car1)
+                Select Case Asc(UCase(car1))
                     Case 65
                         N1 = 10
                     Case 66
@@ -91,7 +91,7 @@ Module Variabili
             If (Asc(car2) >= 48) And (Asc(car2) <= 57) Then
                 N2 = Val(car2)
             Else
-                Select Case Asc(car2)
+                Select Case Asc(UCase(car2))
                     Case 65
                         N2 = 10
                     Case 66
