@@ -86,7 +86,6 @@ Module Variabili
                     Case 70
                         N1 = 15
                 End Select
-                N1 = N1
             End If
             If (Asc(car2) >= 48) And (Asc(car2) <= 57) Then
                 N2 = Val(car2)
