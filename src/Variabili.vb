@@ -40,14 +40,14 @@ Module Variabili
     ''' gives 65+66=131 and 255-131=124, and an empty string gives 255.
     ''' </summary>
     Public Function check_sum(ByVal dati As String)
-        Dim stringa As Long
+        Dim somma As Long
         Dim ii As Integer
-        stringa = 0
+        somma = 0
         For ii = 1 To Len(dati)
-            stringa = stringa + Asc(Mid(dati, ii, 1))
+            somma = somma + Asc(Mid(dati, ii, 1))
         Next
-        stringa = 255 - (255 And stringa)
-        check_sum = stringa
+        somma = 255 - (255 And somma)
+        check_sum = somma
     End Function
 
     ''' <summary>
