@@ -149,7 +149,7 @@ Public Class SelectCom
     Private Sub StartButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StartButton.Click
         Try
             Timer_Sel.Stop()
-            Variabili.flag_operazione = 99
+            Variabili.flag_operazione = Variabili.NO_OPERATION
             SerialPort1.Close()
             FrmSetup.Visible = True
             FrmSetup.Show()
