@@ -183,7 +183,7 @@ Public Class SelectCom
         Try
             ' Example file content for COM3 at 19200: "COM3" CRLF "19200" CRLF. This is the same
             ' two-line layout Form1_Load reads back.
-            Dim stringaScritta = Variabili.Porta_Seriale & vbCrLf & CType(Variabili.Baud_Rate, String) & vbCrLf
+            Dim stringaScritta = Variabili.Porta_Seriale & vbCrLf & Variabili.Baud_Rate & vbCrLf
             My.Computer.FileSystem.WriteAllText(Percorso, stringaScritta, False)
         Catch ex As Exception
             FileClose()
@@ -209,7 +209,7 @@ Public Class SelectCom
 
 
         Try
-            Dim stringaScritta = Variabili.Porta_Seriale & vbCrLf & CType(Variabili.Baud_Rate, String) & vbCrLf
+            Dim stringaScritta = Variabili.Porta_Seriale & vbCrLf & Variabili.Baud_Rate & vbCrLf
             My.Computer.FileSystem.WriteAllText(Percorso, stringaScritta, False)
         Catch ex As Exception
             FileClose()
@@ -235,7 +235,7 @@ Public Class SelectCom
 
 
         Try
-            Dim stringaScritta = Variabili.Porta_Seriale & vbCrLf & CType(Variabili.Baud_Rate, String) & vbCrLf
+            Dim stringaScritta = Variabili.Porta_Seriale & vbCrLf & Variabili.Baud_Rate & vbCrLf
             My.Computer.FileSystem.WriteAllText(Percorso, stringaScritta, False)
         Catch ex As Exception
             FileClose()
@@ -261,7 +261,7 @@ Public Class SelectCom
 
 
         Try
-            Dim stringaScritta = Variabili.Porta_Seriale & vbCrLf & CType(Variabili.Baud_Rate, String) & vbCrLf
+            Dim stringaScritta = Variabili.Porta_Seriale & vbCrLf & Variabili.Baud_Rate & vbCrLf
             My.Computer.FileSystem.WriteAllText(Percorso, stringaScritta, False)
         Catch ex As Exception
             FileClose()
@@ -287,7 +287,7 @@ Public Class SelectCom
 
 
         Try
-            Dim stringaScritta = Variabili.Porta_Seriale & vbCrLf & CType(Variabili.Baud_Rate, String) & vbCrLf
+            Dim stringaScritta = Variabili.Porta_Seriale & vbCrLf & Variabili.Baud_Rate & vbCrLf
             My.Computer.FileSystem.WriteAllText(Percorso, stringaScritta, False)
         Catch ex As Exception
             FileClose()
@@ -313,7 +313,7 @@ Public Class SelectCom
 
 
         Try
-            Dim stringaScritta = Variabili.Porta_Seriale & vbCrLf & CType(Variabili.Baud_Rate, String) & vbCrLf
+            Dim stringaScritta = Variabili.Porta_Seriale & vbCrLf & Variabili.Baud_Rate & vbCrLf
             My.Computer.FileSystem.WriteAllText(Percorso, stringaScritta, False)
         Catch ex As Exception
             FileClose()
@@ -339,7 +339,7 @@ Public Class SelectCom
 
 
         Try
-            Dim stringaScritta = Variabili.Porta_Seriale & vbCrLf & CType(Variabili.Baud_Rate, String) & vbCrLf
+            Dim stringaScritta = Variabili.Porta_Seriale & vbCrLf & Variabili.Baud_Rate & vbCrLf
             My.Computer.FileSystem.WriteAllText(Percorso, stringaScritta, False)
         Catch ex As Exception
             FileClose()
@@ -365,7 +365,7 @@ Public Class SelectCom
 
 
         Try
-            Dim stringaScritta = Variabili.Porta_Seriale & vbCrLf & CType(Variabili.Baud_Rate, String) & vbCrLf
+            Dim stringaScritta = Variabili.Porta_Seriale & vbCrLf & Variabili.Baud_Rate & vbCrLf
             My.Computer.FileSystem.WriteAllText(Percorso, stringaScritta, False)
         Catch ex As Exception
             FileClose()
@@ -424,7 +424,7 @@ Public Class SelectCom
         Connetti()
 
         Try
-            Dim stringaScritta = Variabili.Porta_Seriale & vbCrLf & CType(Variabili.Baud_Rate, String) & vbCrLf
+            Dim stringaScritta = Variabili.Porta_Seriale & vbCrLf & Variabili.Baud_Rate & vbCrLf
             My.Computer.FileSystem.WriteAllText(Percorso, stringaScritta, False)
         Catch ex As Exception
             FileClose()
